@@ -83,6 +83,7 @@ Partial Class ChangePassword_FirstLogin
                 PageHelper.ResetControls(eControlState.Disable, Me.uxCancel, Me.uxSubmit)
             End If
         End If
+        If Session("HelpDesk_LoginPolicyFailed") = True Then ValidateDetails()
     End Sub
 
 #End Region
