@@ -94,7 +94,7 @@ Namespace MelleLio.WsHelpDesk.Proxy
             End SyncLock
         End Function
 
-        ' The sign-in password alone. The flags the page always passes as False are not read.
+        ' The sign-in password alone: the flags and isTrEnabled are not read.
         Public Function ValidateAndUpdatePassword(ByVal unusedFlag1 As Boolean, ByVal unusedFlag2 As Boolean, ByVal userId As String, ByVal oldPassword As String,
                                                   ByVal newPassword As String, ByVal confirmPassword As String, ByRef msg As String, ByVal isTrEnabled As Boolean,
                                                   ByVal unusedFlag3 As Boolean, ByVal validateOnly As Boolean) As Boolean
