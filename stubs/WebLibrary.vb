@@ -41,8 +41,8 @@ Namespace Pelravia.WebLibrary
 
         ' Writes the message into the current page's uxMessageBoard label and shows uxMessageBoardDiv,
         ' styled for the message type. A later call in the same request replaces the message. Every
-        ' caller passes True for show; it is not read here.
-        Public Shared Sub Show(ByVal message As String, ByVal show As Boolean, ByVal messageType As eMessageType)
+        ' caller passes True for display; it is not read here.
+        Public Shared Sub Show(ByVal message As String, ByVal display As Boolean, ByVal messageType As eMessageType)
             Dim page As Page = CType(HttpContext.Current.Handler, Page)
             CType(page.FindControl("uxMessageBoard"), Label).Text = message
             Dim board As HtmlGenericControl = CType(page.FindControl("uxMessageBoardDiv"), HtmlGenericControl)
