@@ -138,7 +138,7 @@ Partial Class ChangePassword_FirstLogin
     ' <remarks></remarks>
     Private Sub ClearPin()
         ' This puts the form back to the first step. Fields are cleared and re-enabled, the OTP
-        ' controls are hidden, and the stored sign-in passwords are dropped.
+        ' controls are hidden, and the stored passwords are dropped.
         PageHelper.ResetControls(eControlState.Clear, Me.uxOTP, Me.uxOldPassword, Me.uxNewPassword, Me.uxConfirmPassword, Me.uxOldTRPassword, Me.uxNewTrPassword, Me.uxConfirmTrPassword, uxOldPrfPassword, uxNewPrfPassword, uxConfirmPrfPassword)
         PageHelper.ResetControls(eControlState.Display, Me.uxOldPassword, Me.uxNewPassword, Me.uxConfirmPassword, Me.uxOldTRPassword, Me.uxNewTrPassword, Me.uxConfirmTrPassword, uxOldPrfPassword, uxNewPrfPassword, uxConfirmPrfPassword)
         Me.uxOTPView.Visible = False
@@ -152,6 +152,12 @@ Partial Class ChangePassword_FirstLogin
         Session.Remove("HelpDesk_FirstLogin_OldPassword")
         Session.Remove("HelpDesk_FirstLogin_NewPassword")
         Session.Remove("HelpDesk_FirstLogin_ConfirmPassword")
+        Session.Remove("HelpDesk_FirstLogin_OldTRPassword")
+        Session.Remove("HelpDesk_FirstLogin_NewTrPassword")
+        Session.Remove("HelpDesk_FirstLogin_ConfirmTrPassword")
+        Session.Remove("HelpDesk_FirstLogin_OldPrfPassword")
+        Session.Remove("HelpDesk_FirstLogin_NewPrfPassword")
+        Session.Remove("HelpDesk_FirstLogin_ConfirmPrfPassword")
     End Sub
 
 #End Region
@@ -169,13 +175,15 @@ Partial Class ChangePassword_FirstLogin
                 Dim allSave As Boolean = False
                 Dim msgType As Short = 0
                 Dim authenticationClient As AuthenticationClient = New AuthenticationClient
-                ' This branch reads the passwords from the text boxes. The sign-in-only branch
-                ' reads the copies stored in session by uxSubmit_Click.
+                ' Both branches read the copies stored in session by uxSubmit_Click: the text
+                ' boxes are locked (disabled) at the OTP step, so their values are not posted.
                 If (IsTrEnabled Or SessionHelper.IsProfilePasswordRequired) Then
                     ' This is the same call as in uxSubmit_Click, but the last argument is False
                     ' here and True there. Keep the other arguments in step between the two calls.
-                    allSave = authenticationClient.ValidateLoginAndPwdUpdateBoth(CStr(SessionHelper.User.UserId), uxOldPassword.Text, _
-                                        uxNewPassword.Text, uxConfirmPassword.Text, uxOldTRPassword.Text, uxNewTrPassword.Text, uxConfirmTrPassword.Text, uxOldPrfPassword.Text, uxNewPrfPassword.Text, uxConfirmPrfPassword.Text, _
+                    allSave = authenticationClient.ValidateLoginAndPwdUpdateBoth(CStr(SessionHelper.User.UserId), CStr(Session("HelpDesk_FirstLogin_OldPassword")), _
+                                        CStr(Session("HelpDesk_FirstLogin_NewPassword")), CStr(Session("HelpDesk_FirstLogin_ConfirmPassword")), _
+                                        CStr(Session("HelpDesk_FirstLogin_OldTRPassword")), CStr(Session("HelpDesk_FirstLogin_NewTrPassword")), CStr(Session("HelpDesk_FirstLogin_ConfirmTrPassword")), _
+                                        CStr(Session("HelpDesk_FirstLogin_OldPrfPassword")), CStr(Session("HelpDesk_FirstLogin_NewPrfPassword")), CStr(Session("HelpDesk_FirstLogin_ConfirmPrfPassword")), _
                                         msg, msgType, IsTrEnabled, SessionHelper.IsProfilePasswordRequired, False)
 
                 Else
@@ -342,11 +350,17 @@ Partial Class ChangePassword_FirstLogin
                     uxNewPrfPassword.Enabled = False
                     uxOldPrfPassword.Enabled = False
                     uxConfirmPrfPassword.Enabled = False
-                    ' Only the sign-in passwords are kept in session. ClearPendingPasswords
+                    ' The passwords are kept in session for uxSave_Click. ClearPendingPasswords
                     ' removes them on cancel and after a successful save.
                     Session("HelpDesk_FirstLogin_OldPassword") = uxOldPassword.Text
                     Session("HelpDesk_FirstLogin_NewPassword") = uxNewPassword.Text
                     Session("HelpDesk_FirstLogin_ConfirmPassword") = uxConfirmPassword.Text
+                    Session("HelpDesk_FirstLogin_OldTRPassword") = uxOldTRPassword.Text
+                    Session("HelpDesk_FirstLogin_NewTrPassword") = uxNewTrPassword.Text
+                    Session("HelpDesk_FirstLogin_ConfirmTrPassword") = uxConfirmTrPassword.Text
+                    Session("HelpDesk_FirstLogin_OldPrfPassword") = uxOldPrfPassword.Text
+                    Session("HelpDesk_FirstLogin_NewPrfPassword") = uxNewPrfPassword.Text
+                    Session("HelpDesk_FirstLogin_ConfirmPrfPassword") = uxConfirmPrfPassword.Text
                 End If
             Else
                 If (msg = "BothPasswordShouldNotBeSame") Then

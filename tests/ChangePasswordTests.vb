@@ -149,7 +149,8 @@ Public Class ChangePasswordTests
         Assert.NotNull(browser.Tag("prfPassRow"))
         Dim sets As String()() = {Boxes("", "Gita2024", "gita5678"), Boxes("Tr", "GitaTr2024", "gitatr999"), Boxes("Prf", "GitaPf2024", "gitapf999")}
         browser.Post(sets.SelectMany(Function(b) b).Concat({"uxSubmit", "Confirm"}).ToArray())
-        Submit(browser, site.LatestOtp("5007"), sets)
+        ' The boxes are locked (disabled) at the OTP step, so a browser posts the OTP alone.
+        Submit(browser, site.LatestOtp("5007"))
         Assert.Contains("Your passwords have been changed.", browser.Html)
         browser.SignIn("gita", "gita5678")
         Assert.Contains("No password change is due.", browser.Html)
