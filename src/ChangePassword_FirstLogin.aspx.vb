@@ -286,6 +286,9 @@ Partial Class ChangePassword_FirstLogin
             ElseIf (uxNewPassword.Text = uxNewTrPassword.Text) Then
                 MessageBox.Show("New Sign In And New Transaction password should not be same", True, MessageBox.eMessageType.Information)
                 Return False
+            ElseIf (uxNewPassword.Text = uxNewPrfPassword.Text) Then
+                MessageBox.Show("New Sign In And New Profile password should not be same", True, MessageBox.eMessageType.Information)
+                Return False
             ElseIf (uxNewPrfPassword.Text = uxNewTrPassword.Text) Then
                 MessageBox.Show("New Transaction password And New Profile password should not be same", True, MessageBox.eMessageType.Information)
                 Return False
