@@ -112,9 +112,8 @@ Public Class changepassword_firstlogin_aspx
         Dim ctrl As New HtmlHead("head")
         Head1 = ctrl
         ctrl.ID = "Head1"
-        Dim meta1 As HtmlMeta = Me.__BuildControl__control2()
         Dim parser As IParserAccessor = ctrl
-        parser.AddParsedSubObject(meta1)
+        parser.AddParsedSubObject(Me.__BuildControl__control2())
         parser.AddParsedSubObject(Me.__BuildControl__control3())
         parser.AddParsedSubObject(Me.__BuildControl__control4())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <!-- The above 3 meta tags *must* come first in the head; any other head content must come *after* these tags -->" & vbCrLf & vbCrLf & "    "))
