@@ -96,9 +96,8 @@ Partial Class ChangePassword_FirstLogin
     ' <remarks></remarks>
     Private Sub ValidateDetails()
         uxMessageBoardDiv.Visible = False
-        Dim ds As New DataSet
         Dim client As AuthenticationClient = New AuthenticationClient
-        ds = client.CheckForFirstLogin(SessionHelper.User.UserId)
+        Dim ds As DataSet = client.CheckForFirstLogin(SessionHelper.User.UserId)
         ' Missing tables, missing rows and DBNull columns all count as no change needed, so no
         ' message is shown.
         If ds.Tables.Count <> 0 Then
@@ -250,7 +249,7 @@ Partial Class ChangePassword_FirstLogin
         End If
         ' Transaction checks run only when the session flag is not 0. When they run, the new
         ' sign-in and new transaction passwords must differ.
-        If CBool(IIf(Session("IS_TRANPASSWORD_REQUIRED").ToString() = 0, False, True)) Then
+        If IIf(Session("IS_TRANPASSWORD_REQUIRED").ToString() = 0, False, True) Then
 
             If (uxOldTRPassword.Text = String.Empty) Then
                 MessageBox.Show("Please enter old Transaction password", True, MessageBox.eMessageType.Information)
