@@ -233,7 +233,7 @@ Partial Class ChangePassword_FirstLogin
     Protected Sub uxCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles uxCancel.Click
         ClearPin()
     End Sub
-    Private Function validate() As Boolean
+    Private Function ValidatePasswords() As Boolean
         If (uxOldPassword.Text = String.Empty) Then
             MessageBox.Show("Please enter old Sign In password", True, MessageBox.eMessageType.Information)
             Return False
@@ -304,7 +304,7 @@ Partial Class ChangePassword_FirstLogin
         Try
             ' Nothing is sent to the service until all local checks pass. Each failed check shows
             ' one message and stops at the first problem.
-            If validate() = False Then
+            If ValidatePasswords() = False Then
                 Exit Sub
             End If
 
